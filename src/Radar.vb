@@ -1,0 +1,215 @@
+Public Class Radar
+    Public zoomer As Double
+    Public lat As String
+    Public lon As String
+    Public firstrun As Boolean
+    Public imgpnt As Point
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Button9.Click, AddressOf Button9_Click
+    End Sub
+
+    ''' <summary>
+    ''' Go always resets the tilt highlight to the first tilt, 0.5.
+    ''' </summary>
+    Private Sub Button1_Click() Handles Button1.Click
+        Button2.BackColor = Color.Green
+        Button3.BackColor = Color.LightGray
+        Button4.BackColor = Color.LightGray
+        Button5.BackColor = Color.LightGray
+
+
+        Button1m(zoomer)
+
+
+    End Sub
+
+    Private Sub Button2_Click() Handles Button2.Click
+        Button2.BackColor = Color.Green
+        Button3.BackColor = Color.LightGray
+        Button4.BackColor = Color.LightGray
+        Button5.BackColor = Color.LightGray
+
+
+        Button1m(zoomer)
+    End Sub
+
+    Private Sub Button3_Click() Handles Button3.Click
+        Button2.BackColor = Color.LightGray
+        Button3.BackColor = Color.Green
+        Button4.BackColor = Color.LightGray
+        Button5.BackColor = Color.LightGray
+
+        Button1m(zoomer)
+    End Sub
+
+    Private Sub Button4_Click() Handles Button4.Click
+        Button2.BackColor = Color.LightGray
+        Button3.BackColor = Color.LightGray
+        Button4.BackColor = Color.Green
+        Button5.BackColor = Color.LightGray
+
+
+        Button1m(zoomer)
+    End Sub
+
+    Private Sub Button5_Click() Handles Button5.Click
+        Button2.BackColor = Color.LightGray
+        Button3.BackColor = Color.LightGray
+        Button4.BackColor = Color.LightGray
+        Button5.BackColor = Color.Green
+
+
+        Button1m(zoomer)
+    End Sub
+
+    Private Sub Button7_Click() Handles Button7.Click
+        ' Zoom In lowers zoomer. Repeated 0.1 steps on a Double carry rounding, so a limit test
+        ' can trip one step later than the decimal values suggest.
+        zoomer -= 0.1
+
+        If zoomer < 0.3 Then
+            Button7.Enabled = False
+
+        Else
+            Button6.Enabled = True
+
+        End If
+
+        Button1m(zoomer)
+
+
+    End Sub
+
+
+    Private Sub Button6_Click() Handles Button6.Click
+
+        zoomer += 0.1
+
+        If zoomer > 0.9 Then
+
+            Button6.Enabled = False
+
+        Else
+            Button7.Enabled = True
+        End If
+
+
+        Button1m(zoomer)
+    End Sub
+
+    Private Sub Page_Load() Handles MyBase.Load
+        Dim oXml As New Xml.XmlDocument
+        oXml.XmlResolver = Nothing
+
+        Try
+            oXml.Load("http://api.wunderground.com/auto/wui/geo/GeoLookupXML/index.xml?query=" & Form1.zip)
+        Catch ex As Exception
+            MsgBox("The program could not get your current radar site and will start at default radar site. Error Details: " & ex.Message)
+
+            ' If the site lookup fails, the image is still requested, using the site chosen in the
+            ' designer.
+            Button1m(zoomer)
+
+            Exit Sub
+        End Try
+        Dim xmlss As String
+        xmlss = oXml.InnerXml
+        ' The three characters after the last "ID=" in the lookup reply become the site text,
+        ' replacing the designer default "Melbourne, FL MLB".
+        DropDownList1.Text = xmlss.Substring(xmlss.LastIndexOf("ID=") + 3, 3)
+
+        Try
+            oXml.Load("http://www.weather.gov/forecasts/xml/SOAP_server/ndfdXMLclient.php?whichClient=LatLonListZipCode&lat=&lon=&listLatLon=&lat1=&lon1=&lat2=&lon2=&resolutionSub=&listLat1=&listLon1=&listLat2=&listLon2=&resolutionList=&endPoint1Lat=&endPoint1Lon=&endPoint2Lat=&endPoint2Lon=&listEndPoint1Lat=&listEndPoint1Lon=&listEndPoint2Lat=&listEndPoint2Lon=&zipCodeList=&listZipCodeList=" & Form1.zip & "&centerPointLat=&centerPointLon=&distanceLat=&distanceLon=&resolutionSquare=&listCenterPointLat=&listCenterPointLon=&listDistanceLat=&listDistanceLon=&listResolutionSquare=&citiesLevel=&listCitiesLevel=&sector=&gmlListLatLon=&featureType=&requestedTime=&startTime=&endTime=&compType=&propertyName=&product=time-series&begin=2004-01-01T00%3A00%3A00&end=2014-04-01T00%3A00%3A00&maxt=maxt&Submit=Submit")
+        Catch ex As Exception
+            MsgBox("The program could not get your current location and will center the radar image at the radar site Error Details: " & ex.Message)
+
+            ' If the location lookup fails, the handler returns without calling Button1m, so lat
+            ' and lon are not filled here.
+            Exit Sub
+        End Try
+
+
+        Please_Wait_Loading.ProgressBar1.Value = 25
+
+
+        Dim xmls2 As String
+        xmlss = oXml.InnerXml
+        ' The 12 skipped characters are the length of "<latLonList>", so the scan starts at the
+        ' first coordinate character.
+        xmlss = xmlss.Substring(xmlss.LastIndexOf("<latLonList>") + 12)
+
+        Dim with6 As Boolean = False
+        Dim commad As Boolean = False
+
+        Dim y As Integer = -1
+
+        ' Characters before the comma build lat, characters after it build lon, and "<" ends the
+        ' scan; "28.1,-80.6<" gives lat "28.1" and lon "-80.6". The comma itself is never
+        ' appended.
+        Do Until commad
+
+
+            y += 1
+
+
+
+
+            xmls2 = xmlss.Substring(y, 1)
+
+
+            If xmls2 = "<" Then
+
+                commad = True
+
+
+            End If
+
+            If xmls2 = "," Then
+
+                y += 1
+
+                xmls2 = xmlss.Substring(y, 1)
+                with6 = True
+
+            End If
+
+            If xmls2 <> "," And commad = False And with6 = False Then
+
+                lat = lat & xmls2
+
+            ElseIf xmls2 <> "<" And commad = False And with6 = True Then
+
+                lon = lon & xmls2
+
+            End If
+
+
+
+
+        Loop
+
+
+        Button1m(zoomer)
+
+
+    End Sub
+
+    Private Sub Button8_Click() Handles Button8.Click
+        Button1m(zoomer)
+    End Sub
+
+    Private Sub CheckBox2_CheckedChanged() Handles CheckBox2.CheckedChanged
+
+        If CheckBox1.Checked Then
+            Image2.Visible = True
+
+
+        Else
+
+            Image2.Visible = False
+        End If
+
+    End Sub
+End Class
