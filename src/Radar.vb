@@ -8,6 +8,10 @@ Public Class Radar
     Public Sub New()
         InitializeComponent()
         AddHandler Button9.Click, AddressOf Button9_Click
+        zoomer = 1
+        firstrun = True
+        ' The middle of the 640x480 radar image.
+        imgpnt = New Point(320, 240)
     End Sub
 
     ''' <summary>
@@ -65,9 +69,8 @@ Public Class Radar
     End Sub
 
     Private Sub Button7_Click() Handles Button7.Click
-        ' Zoom In lowers zoomer. Repeated 0.1 steps on a Double carry rounding, so a limit test
-        ' can trip one step later than the decimal values suggest.
-        zoomer -= 0.1
+        ' Zoom In lowers zoomer, rounded to one decimal so that repeated 0.1 steps don't drift.
+        zoomer = Math.Round(zoomer - 0.1, 1)
 
         If zoomer < 0.3 Then
             Button7.Enabled = False
@@ -85,7 +88,7 @@ Public Class Radar
 
     Private Sub Button6_Click() Handles Button6.Click
 
-        zoomer += 0.1
+        zoomer = Math.Round(zoomer + 0.1, 1)
 
         If zoomer > 0.9 Then
 
@@ -125,8 +128,9 @@ Public Class Radar
         Catch ex As Exception
             MsgBox("The program could not get your current location and will center the radar image at the radar site Error Details: " & ex.Message)
 
-            ' If the location lookup fails, the handler returns without calling Button1m, so lat
-            ' and lon are not filled here.
+            ' If the location lookup fails, lat and lon stay empty and the image centres on the site.
+            Button1m(zoomer)
+
             Exit Sub
         End Try
 
@@ -196,13 +200,55 @@ Public Class Radar
 
     End Sub
 
+    ''' <summary>
+    ''' Requests the radar image for the chosen site, product, tilt and overlays at the given scale,
+    ''' centred on imgpnt and marking the user's place when lat and lon are known.
+    ''' </summary>
+    Private Sub Button1m(ByVal zoom As Double)
+        Dim type As String = DropDownList12.Text.Substring(DropDownList12.Text.Length - 3)
+
+        If Button3.BackColor = Color.Green Then
+            type = type.Replace("0", "1")
+        ElseIf Button4.BackColor = Color.Green Then
+            type = type.Replace("0", "2")
+        ElseIf Button5.BackColor = Color.Green Then
+            type = type.Replace("0", "3")
+        End If
+
+        Image1.ImageLocation = "http://radblast.wunderground.com/cgi-bin/radar/WUNIDS_map?station=" & DropDownList1.Text.Substring(DropDownList1.Text.Length - 3) & _
+            "&type=" & type & "&num=" & DropDownList3.Text & "&showstorms=" & TextBox1.Value & _
+            "&lightning=" & If(CheckBox1.Checked, 1, 0) & "&severe=" & If(CheckBox2.Checked, 1, 0) & _
+            "&smooth=" & If(CheckBox3.Checked, 1, 0) & "&rainsnow=" & If(CheckBox4.Checked, 1, 0) & _
+            "&noclutter=" & If(CheckBox5.Checked, 0, 1) & "&scale=" & zoom & _
+            "&centerx=" & imgpnt.X & "&centery=" & imgpnt.Y & "&lat=" & lat & "&lon=" & lon & "&label=you"
+
+        If firstrun Then
+            Button2.Enabled = True
+            Button3.Enabled = True
+            Button4.Enabled = True
+            Button5.Enabled = True
+            Button7.Enabled = True
+            Button8.Enabled = True
+
+            firstrun = False
+        End If
+    End Sub
+
+    Private Sub Image1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Image1.MouseClick
+        imgpnt = e.Location
+    End Sub
+
+    Private Sub Button9_Click()
+        Button1m(zoomer / 2)
+    End Sub
+
     Private Sub Button8_Click() Handles Button8.Click
         Button1m(zoomer)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged() Handles CheckBox2.CheckedChanged
 
-        If CheckBox1.Checked Then
+        If CheckBox2.Checked Then
             Image2.Visible = True
 
 

@@ -1,0 +1,3 @@
+Public Class Please_Wait_Loading
+
+End Class
