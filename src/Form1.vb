@@ -5,7 +5,7 @@ Public Class Form1
         zip = TextBox1.Text
 
         Please_Wait_Loading.Show()
-        Please_Wait_Loading.Refresh()
+        Application.DoEvents()
 
         Radar.Show()
 
