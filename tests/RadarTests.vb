@@ -9,6 +9,7 @@ Public Class RadarTests
     Private ReadOnly forms As tempteller.My.MyProject.MyForms = tempteller.My.MyProject.Forms
     Private ReadOnly opened As New List(Of Form)
     Private messaged As Boolean
+    Private Shared ReadOnly StandIn As New WebProxy("http://127.0.0.1:8040")
 
     Shared Sub New()
         Dim services As New Threading.Thread(AddressOf stubs.WebServices.Main) With {.IsBackground = True}
@@ -22,7 +23,7 @@ Public Class RadarTests
                 Threading.Thread.Sleep(50)
             End Try
         Next
-        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:8040")
+        WebRequest.DefaultWebProxy = StandIn
     End Sub
 
     ' Runs a step of a window that may stop on a message box: the box is answered, and noted.
@@ -66,7 +67,7 @@ Public Class RadarTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:8040")
+        WebRequest.DefaultWebProxy = StandIn
         For Each form As Form In opened
             form.Close()
         Next
