@@ -95,7 +95,7 @@ Partial Class Radar
         'DropDownList12
         '
         Me.DropDownList12.FormattingEnabled = True
-        Me.DropDownList12.Items.AddRange(New Object() {"Reflectivity(124 Mi) N0R", "Reflectivity(248 Mi) N0Z", "Composite(124 Mi) NCR", "Velocity N0V"">Velocity N0V", "SRV N0S", "Rain Accumulation Storm Total NTP", "Rain Accumulation 1hr N1P", "Echo Tops NET", "Vertically Integrated Liquid NVL"})
+        Me.DropDownList12.Items.AddRange(New Object() {"Reflectivity(124 Mi) N0R", "Reflectivity(248 Mi) N0Z", "Composite(124 Mi) NCR", "Velocity N0V", "SRV N0S", "Rain Accumulation Storm Total NTP", "Rain Accumulation 1hr N1P", "Echo Tops NET", "Vertically Integrated Liquid NVL"})
         Me.DropDownList12.Location = New System.Drawing.Point(357, 6)
         Me.DropDownList12.Name = "DropDownList12"
         Me.DropDownList12.Size = New System.Drawing.Size(190, 21)

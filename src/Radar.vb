@@ -120,8 +120,8 @@ Public Class Radar
         Dim xmlss As String
         xmlss = oXml.InnerXml
         ' The three characters after the last "ID=" in the lookup reply become the site text,
-        ' replacing the designer default "Melbourne, FL MLB".
-        DropDownList1.Text = xmlss.Substring(xmlss.LastIndexOf("ID=") + 3, 3)
+        ' replacing the designer default "Melbourne, FL MLB"; a reply without "ID=" keeps it.
+        If xmlss.LastIndexOf("ID=") > -1 Then DropDownList1.Text = xmlss.Substring(xmlss.LastIndexOf("ID=") + 3, 3)
 
         Try
             oXml.Load("http://www.weather.gov/forecasts/xml/SOAP_server/ndfdXMLclient.php?whichClient=LatLonListZipCode&lat=&lon=&listLatLon=&lat1=&lon1=&lat2=&lon2=&resolutionSub=&listLat1=&listLon1=&listLat2=&listLon2=&resolutionList=&endPoint1Lat=&endPoint1Lon=&endPoint2Lat=&endPoint2Lon=&listEndPoint1Lat=&listEndPoint1Lon=&listEndPoint2Lat=&listEndPoint2Lon=&zipCodeList=&listZipCodeList=" & Form1.zip & "&centerPointLat=&centerPointLon=&distanceLat=&distanceLon=&resolutionSquare=&listCenterPointLat=&listCenterPointLon=&listDistanceLat=&listDistanceLon=&listResolutionSquare=&citiesLevel=&listCitiesLevel=&sector=&gmlListLatLon=&featureType=&requestedTime=&startTime=&endTime=&compType=&propertyName=&product=time-series&begin=2004-01-01T00%3A00%3A00&end=2014-04-01T00%3A00%3A00&maxt=maxt&Submit=Submit")
