@@ -24,7 +24,7 @@ Public Class Radar
         Button5.BackColor = Color.LightGray
 
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
 
 
     End Sub
@@ -36,7 +36,7 @@ Public Class Radar
         Button5.BackColor = Color.LightGray
 
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
     End Sub
 
     Private Sub Button3_Click() Handles Button3.Click
@@ -45,7 +45,7 @@ Public Class Radar
         Button4.BackColor = Color.LightGray
         Button5.BackColor = Color.LightGray
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
     End Sub
 
     Private Sub Button4_Click() Handles Button4.Click
@@ -55,7 +55,7 @@ Public Class Radar
         Button5.BackColor = Color.LightGray
 
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
     End Sub
 
     Private Sub Button5_Click() Handles Button5.Click
@@ -65,7 +65,7 @@ Public Class Radar
         Button5.BackColor = Color.Green
 
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
     End Sub
 
     Private Sub Button7_Click() Handles Button7.Click
@@ -80,7 +80,7 @@ Public Class Radar
 
         End If
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
 
 
     End Sub
@@ -99,7 +99,7 @@ Public Class Radar
         End If
 
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
     End Sub
 
     Private Sub Page_Load() Handles MyBase.Load
@@ -113,7 +113,7 @@ Public Class Radar
 
             ' If the site lookup fails, the image is still requested, using the site chosen in the
             ' designer.
-            Button1m(zoomer)
+            RequestImage(zoomer)
 
             Exit Sub
         End Try
@@ -129,7 +129,7 @@ Public Class Radar
             MsgBox("The program could not get your current location and will center the radar image at the radar site Error Details: " & ex.Message)
 
             ' If the location lookup fails, lat and lon stay empty and the image centres on the site.
-            Button1m(zoomer)
+            RequestImage(zoomer)
 
             Exit Sub
         End Try
@@ -195,7 +195,7 @@ Public Class Radar
         Loop
 
 
-        Button1m(zoomer)
+        RequestImage(zoomer)
 
 
     End Sub
@@ -204,7 +204,7 @@ Public Class Radar
     ''' Requests the radar image for the chosen site, product, tilt and overlays at the given scale,
     ''' centred on imgpnt and marking the user's place when lat and lon are known.
     ''' </summary>
-    Private Sub Button1m(ByVal zoom As Double)
+    Private Sub RequestImage(ByVal zoom As Double)
         Dim type As String = DropDownList12.Text.Substring(DropDownList12.Text.Length - 3)
 
         If Button3.BackColor = Color.Green Then
@@ -239,11 +239,11 @@ Public Class Radar
     End Sub
 
     Private Sub Button9_Click()
-        Button1m(zoomer / 2)
+        RequestImage(zoomer / 2)
     End Sub
 
     Private Sub Button8_Click() Handles Button8.Click
-        Button1m(zoomer)
+        RequestImage(zoomer)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged() Handles CheckBox2.CheckedChanged
