@@ -138,21 +138,21 @@ Public Class Radar
         Please_Wait_Loading.ProgressBar1.Value = 25
 
 
-        Dim xmls2 As String
+        Dim character As String
         xmlss = oXml.InnerXml
         ' The 12 skipped characters are the length of "<latLonList>", so the scan starts at the
         ' first coordinate character.
         xmlss = xmlss.Substring(xmlss.LastIndexOf("<latLonList>") + 12)
 
-        Dim with6 As Boolean = False
-        Dim commad As Boolean = False
+        Dim afterComma As Boolean = False
+        Dim ended As Boolean = False
 
         Dim y As Integer = -1
 
         ' Characters before the comma build lat, characters after it build lon, and "<" ends the
         ' scan; "28.1,-80.6<" gives lat "28.1" and lon "-80.6". The comma itself is never
         ' appended.
-        Do Until commad
+        Do Until ended
 
 
             y += 1
@@ -160,32 +160,32 @@ Public Class Radar
 
 
 
-            xmls2 = xmlss.Substring(y, 1)
+            character = xmlss.Substring(y, 1)
 
 
-            If xmls2 = "<" Then
+            If character = "<" Then
 
-                commad = True
+                ended = True
 
 
             End If
 
-            If xmls2 = "," Then
+            If character = "," Then
 
                 y += 1
 
-                xmls2 = xmlss.Substring(y, 1)
-                with6 = True
+                character = xmlss.Substring(y, 1)
+                afterComma = True
 
             End If
 
-            If xmls2 <> "," And commad = False And with6 = False Then
+            If character <> "," And ended = False And afterComma = False Then
 
-                lat = lat & xmls2
+                lat = lat & character
 
-            ElseIf xmls2 <> "<" And commad = False And with6 = True Then
+            ElseIf character <> "<" And ended = False And afterComma = True Then
 
-                lon = lon & xmls2
+                lon = lon & character
 
             End If
 
