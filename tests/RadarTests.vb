@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' Each job of the Radar window, run through the program's own forms against the stand-in for the
+' What the Radar window does, run through the program's own forms against the stand-in for the
 ' web services, which runs in this process as the proxy that every request goes through.
 Public Class RadarTests
     Implements IDisposable
@@ -74,7 +74,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job1_OpenRadarTakesTheTypedZipToRadarsLookups()
+    Public Sub OpenRadarTakesTheTypedZipToRadarsLookups()
         opened.Add(forms.Form1)
         forms.Form1.Show()
         forms.Form1.TextBox1.Text = "33602"
@@ -88,7 +88,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job2_LoadFindsTheSiteAndPlaceAndShowsTheImageCentredThere()
+    Public Sub LoadFindsTheSiteAndPlaceAndShowsTheImageCentredThere()
         Dim radar = Open("32501")
 
         Assert.False(messaged)
@@ -101,7 +101,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job2_UnknownZipSaysSoAndRequestsTheDesignersSite()
+    Public Sub UnknownZipSaysSoAndRequestsTheDesignersSite()
         Dim radar = Open("99999")
 
         Assert.True(messaged)
@@ -125,7 +125,7 @@ Public Class RadarTests
     End Class
 
     <Fact>
-    Public Sub Job2_FailedLocationLookupSaysSoAndCentresOnTheSite()
+    Public Sub FailedLocationLookupSaysSoAndCentresOnTheSite()
         WebRequest.DefaultWebProxy = New NoLocationLookup
         Dim radar = Open("33602")
 
@@ -135,7 +135,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job3_GoResetsTheTiltToHalfADegree()
+    Public Sub GoResetsTheTiltToHalfADegree()
         Dim radar = Open("33602")
         Press(radar, radar.Button5)
         radar.DropDownList1.Text = "Miami, Fl MIA"
@@ -148,7 +148,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job4_TiltPicksTheElevationOfTheProduct()
+    Public Sub TiltPicksTheElevationOfTheProduct()
         Dim radar = Open("33602")
 
         For Each tilt In {New With {.Button = radar.Button3, .Type = "N1R"}, New With {.Button = radar.Button4, .Type = "N2R"},
@@ -163,7 +163,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job5_ZoomStepsATenthBetweenItsLimitsBothWays()
+    Public Sub ZoomStepsATenthBetweenItsLimitsBothWays()
         Dim radar = Open("33602")
         Assert.True(radar.Button7.Enabled)
         Assert.False(radar.Button6.Enabled)
@@ -186,7 +186,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job6_UpdateTakesFramesStormTracksAndOverlays()
+    Public Sub UpdateTakesFramesStormTracksAndOverlays()
         Dim radar = Open("33602")
         radar.DropDownList3.Text = "3"
         radar.TextBox1.Value = 5
@@ -200,7 +200,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job7_ShowWarningsShowsAndHidesTheKey()
+    Public Sub ShowWarningsShowsAndHidesTheKey()
         Dim radar = Open("33602")
         radar.CheckBox1.Checked = True
 
@@ -212,7 +212,7 @@ Public Class RadarTests
     End Sub
 
     <Fact>
-    Public Sub Job8_GetCloseUpZoomsInOnTheClickedPoint()
+    Public Sub GetCloseUpZoomsInOnTheClickedPoint()
         Dim radar = Open("33602")
         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .Invoke(radar.Image1, {New MouseEventArgs(MouseButtons.Left, 1, 100, 50, 0)})
